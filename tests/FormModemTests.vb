@@ -2,7 +2,8 @@ Imports System.IO
 Imports Microsoft.Win32
 Imports SMSSender
 
-' Runs under the 3G modem stand-in (stubs/modem/start) with a registry of the test run's own.
+' Runs under the 3G modem stand-in (stubs/modem/start) with a registry of the test run's own,
+' unregistered: no valid activation key is entered or written.
 Public Class FormModemTests
     Implements IDisposable
 
@@ -87,7 +88,9 @@ Public Class FormModemTests
     Public Sub EnviaAMensagemACadaNumeroPeloModem()
         Dim caixaDeSaida As String = Environment.GetEnvironmentVariable("MODEM_OUTBOX")
         Dim enviadas As Integer = If(File.Exists(caixaDeSaida), File.ReadAllLines(caixaDeSaida).Length, 0)
+        ' Never this machine's console: nothing is sent unless the stand-in's entry is selected.
         Modem.cmbPorta.SelectedItem = ModemDoStandIn
+        Assert.Equal(ModemDoStandIn, Modem.cmbPorta.Text)
 
         Modem.txtMensagem.Text = "  "
         Modem.lstNumeros.Items.Add("11987654321")
@@ -107,11 +110,41 @@ Public Class FormModemTests
     End Sub
 
     <Fact>
-    Public Sub LinkDoSiteMostraOErroSemFecharATela()
-        FechaMensagem(Mensagens)
-        Chama(Modem.lblLinkJoin, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Modem.lblLinkJoin.Links(0)))
-        Assert.NotEmpty(Mensagens.Single)
-        Assert.True(Modem.Visible AndAlso Modem.Enabled)
+    Public Sub RegistroMostraAChaveDoClienteERecusaChaveErrada()
+        ' The WMI stand-in's volume serial, taken last, first, last but one, second, ...
+        Dim s As String = File.ReadAllText("/etc/machine-id").Substring(0, 8).ToUpper()
+        Dim cliente As String = Nothing
+
+        QuandoAbrir("FormRegistro",
+            Sub(registro As FormRegistro)
+                cliente = registro.txtCliente.Text
+                For Each chave As String In {"CHAVE-ERRADA", ""}
+                    registro.txtAtivacao.Text = chave
+                    FechaMensagem(Mensagens)
+                    registro.cmdRegistrar.PerformClick()
+                Next
+                registro.btnCancelar.PerformClick()
+            End Sub)
+        Chama(Modem.linkRegistro, "OnClick", EventArgs.Empty)
+
+        Assert.Equal(s(7) & s(0) & s(6) & s(1) & s(5) & s(2) & s(4) & s(3), cliente)
+        Assert.Equal({"A chave de ativação não é válida!", "A chave de ativação não é válida!"}, Mensagens)
+        Assert.Null(Registry.LocalMachine.OpenSubKey("Software\ShortMessagingServiceJT"))
+        Assert.True(Modem.Visible)
+        Assert.EndsWith("Clique aqui para registrar!", Modem.linkRegistro.Text)
+    End Sub
+
+    <Fact>
+    Public Sub LinksDoSiteMostramOErroSemFecharAsTelas()
+        Dim registro As New FormRegistro
+        registro.Show()
+        For Each link As LinkLabel In {Modem.lblLinkJoin, registro.lblLinkJoin}
+            FechaMensagem(Mensagens)
+            Chama(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0)))
+        Next
+        Assert.Equal(2, Mensagens.Count)
+        Assert.True(Modem.Visible AndAlso registro.Visible)
+        registro.Close()
     End Sub
 
 End Class
