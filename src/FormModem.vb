@@ -197,10 +197,11 @@ Public Class FormModem
 
         Do While objStreamReader.Peek() > -1
             sLinha = objStreamReader.ReadLine
-            ' Blank or all-letter lines become "" and are still listed.
+            ' Blank or all-letter lines become "" and are skipped.
             sLinha = RetiraCharNumero(sLinha)
+            If sLinha = "" Then Continue Do
             ' The check runs before adding, so the demo keeps at most 10 numbers. The message
-            ' appears only if an 11th line exists.
+            ' appears only if an 11th number exists.
             If lstNumeros.Items.Count = 10 And Not bSistemaRegistrado = True Then
                 MsgBox("Na versão de demonstração são permitidos apenas 10 envios! Registre para utilizar o sistema de forma ilimitada!", MsgBoxStyle.Information)
                 Exit Do
@@ -333,8 +334,7 @@ Public Class FormModem
                 sMensagem = RetiraAcentos(txtMensagem.Text) & "(Registre)"
             End If
 
-            ' A non-numeric entry, such as "" from a blank file line, clears the rest of the list
-            ' and ends the run.
+            ' A non-numeric entry clears the rest of the list and ends the run.
             If Not IsNumeric(lstNumeros.Items(0).ToString) Then
                 lstNumeros.Items.Clear()
                 Exit While

@@ -67,7 +67,7 @@ Public Class FormModemTests
     <Fact>
     Public Sub CarregaSoOsDigitosEDezNumerosNaDemonstracao()
         Modem.txtCaminho.Text = Path.GetTempFileName()
-        File.WriteAllLines(Modem.txtCaminho.Text, {"(11) 9876-5432", "[21] 99999 0000"})
+        File.WriteAllLines(Modem.txtCaminho.Text, {"(11) 9876-5432", "", "sem numero", "[21] 99999 0000"})
         Chama(Modem, "CarregaArquivo")
         Assert.Equal({"1198765432", "21999990000"}, Modem.lstNumeros.Items.Cast(Of String))
 
