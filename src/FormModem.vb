@@ -296,6 +296,7 @@ Public Class FormModem
             toolMensagem.Text = "Enviado!"
 
         Catch ex As Exception
+            PortaSerial.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Erro na comunicação serial")
             toolMensagem.Text = "ERRO: " & ex.Message
             Me.bCancelar = True

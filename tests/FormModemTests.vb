@@ -110,6 +110,31 @@ Public Class FormModemTests
     End Sub
 
     <Fact>
+    Public Sub ModemDesconectadoNoEnvioLiberaAPortaEMantemONumero()
+        ' A modem of the test's own, unplugged (its socat stopped) once the send has opened it.
+        Dim porta As String = Path.GetTempFileName() & ".tty"
+        Dim outroModem As Process = Process.Start("socat", "PTY,link=" & porta & ",rawer EXEC:cat")
+        Aguarda(Function() File.Exists(porta))
+        Dim terminal As String = Process.Start(New ProcessStartInfo("readlink", porta) With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadLine()
+        Modem.cmbPorta.SelectedIndex = Modem.cmbPorta.Items.Add(porta & " - Modem desconectado")
+        Modem.txtMensagem.Text = "Teste"
+        Modem.lstNumeros.Items.Add("11987654321")
+        Task.Run(Sub()
+                     Do Until Modem.toolMensagem.Text.StartsWith("Enviando SMS para ")
+                         Threading.Thread.Sleep(20)
+                     Loop
+                     outroModem.Kill()
+                 End Sub)
+        FechaMensagem(Mensagens)
+        Modem.Button1.PerformClick()
+
+        Assert.StartsWith("ERRO: ", Modem.toolMensagem.Text)
+        Assert.Equal({"11987654321"}, Modem.lstNumeros.Items.Cast(Of String))
+        Dim abertos As String = Process.Start(New ProcessStartInfo("ls", "-l /proc/" & Process.GetCurrentProcess.Id & "/fd") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Assert.DoesNotContain(terminal & " (deleted)", abertos)
+    End Sub
+
+    <Fact>
     Public Sub RegistroMostraAChaveDoClienteERecusaChaveErrada()
         ' The WMI stand-in's volume serial, taken last, first, last but one, second, ...
         Dim s As String = File.ReadAllText("/etc/machine-id").Substring(0, 8).ToUpper()
