@@ -2,8 +2,8 @@ Imports System.IO.Ports
 Imports System.Threading
 
 Public Class FormModem
-    Dim iCont As Int16
-    Dim iSegundosTotais As Int16
+    Dim iCont As Integer
+    Dim iSegundosTotais As Integer
     Dim bCancelar As Boolean
 
     Dim bSistemaRegistrado As Boolean
@@ -287,7 +287,7 @@ Public Class FormModem
             Thread.Sleep(1000)
             iCont = iCont + 1
             ' Each send includes at least 5.6 s of fixed sleeps: 1000 + 4×300 + 2000 + 400 + 1000
-            ' ms. iSegundosTotais is Int16, so the total tops out at 32767 seconds.
+            ' ms.
             iSegundosTotais = iSegundosTotais + DateDiff(DateInterval.Second, Inicio, DateTime.Now)
 
             ' iCont is at least 1 here. For example, 3 sends totalling 19 s show "6.3".
