@@ -286,8 +286,7 @@ Public Class FormModem
             'Aguarda 1 segundo para normalizar
             Thread.Sleep(1000)
             iCont = iCont + 1
-            ' Each send includes at least 5.6 s of fixed sleeps: 1000 + 4×300 + 2000 + 400 + 1000
-            ' ms.
+            ' Each send includes at least 5.6 s of fixed sleeps: 1000 + 4×300 + 2000 + 400 + 1000 ms.
             iSegundosTotais = iSegundosTotais + DateDiff(DateInterval.Second, Inicio, DateTime.Now)
 
             ' iCont is at least 1 here. For example, 3 sends totalling 19 s show "6.3".

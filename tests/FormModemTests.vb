@@ -115,7 +115,6 @@ Public Class FormModemTests
         Dim porta As String = Path.GetTempFileName() & ".tty"
         Dim outroModem As Process = Process.Start("socat", "PTY,link=" & porta & ",rawer EXEC:cat")
         Aguarda(Function() File.Exists(porta))
-        Dim terminal As String = Process.Start(New ProcessStartInfo("readlink", porta) With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadLine()
         Modem.cmbPorta.SelectedIndex = Modem.cmbPorta.Items.Add(porta & " - Modem desconectado")
         Modem.txtMensagem.Text = "Teste"
         Modem.lstNumeros.Items.Add("11987654321")
@@ -131,7 +130,7 @@ Public Class FormModemTests
         Assert.StartsWith("ERRO: ", Modem.toolMensagem.Text)
         Assert.Equal({"11987654321"}, Modem.lstNumeros.Items.Cast(Of String))
         Dim abertos As String = Process.Start(New ProcessStartInfo("ls", "-l /proc/" & Process.GetCurrentProcess.Id & "/fd") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
-        Assert.DoesNotContain(terminal & " (deleted)", abertos)
+        Assert.DoesNotMatch("/dev/pts/\d+ \(deleted\)", abertos)
     End Sub
 
     <Fact>
