@@ -30,7 +30,7 @@ Public Class FormModem
     ''' "-". For example "Ação/Já" becomes "Acao-Ja".
     ''' </summary>
     Public Function RetiraAcentos(ByVal Texto As String) As String
-        Dim ListaComAcentos As String = ""
+        Dim TextoSemAcentos As String = ""
         Dim I As Integer
         Dim str_Letra As String
 
@@ -73,11 +73,11 @@ Public Class FormModem
             str_Letra = str_Letra.Replace("\", "-")
             str_Letra = str_Letra.Replace("/", "-")
 
-            ListaComAcentos = ListaComAcentos + str_Letra
+            TextoSemAcentos = TextoSemAcentos + str_Letra
 
         Next
 
-        RetiraAcentos = ListaComAcentos
+        RetiraAcentos = TextoSemAcentos
     End Function
 
     Private Function BuscaNomeModem(ByVal sPorta As String) As String
