@@ -228,7 +228,7 @@ Public Class FormModem
     Private Sub EnviaSms(ByVal sNumero As String, ByVal sMensagem As String)
         Dim sPorta As String
         Dim PortaSerial As SerialPort
-        Dim PortaOk As DateTime
+        Dim PrazoPorta As DateTime
         Dim Inicio As DateTime
 
         ' Takes the text before the first "-" of the "COM3 - Model" entry built in CarregaPortas.
@@ -245,11 +245,11 @@ Public Class FormModem
             Inicio = DateTime.Now
             PortaSerial.PortName = sPorta
             PortaSerial.Open()
-            PortaOk = DateTime.Now.AddSeconds(2)
+            PrazoPorta = DateTime.Now.AddSeconds(2)
             While Not PortaSerial.IsOpen
                 toolMensagem.Text = "Aguardando abertura da porta..."
                 Application.DoEvents()
-                If (PortaOk < DateTime.Now) Then
+                If (PrazoPorta < DateTime.Now) Then
                     toolMensagem.Text = "ERRO ao abrir porta"
                     ' Returns without counting the send or setting bCancelar, so the caller still
                     ' removes this number and moves on.
@@ -273,11 +273,11 @@ Public Class FormModem
 
             Thread.Sleep(400)
             Application.DoEvents()
-            PortaOk = DateTime.Now.AddSeconds(2)
+            PrazoPorta = DateTime.Now.AddSeconds(2)
             While PortaSerial.IsOpen
                 toolMensagem.Text = "Aguardando fechamento da porta..."
                 Application.DoEvents()
-                If (PortaOk < DateTime.Now) Then
+                If (PrazoPorta < DateTime.Now) Then
                     toolMensagem.Text = "ERRO ao fechar porta"
                     Return
                 End If
