@@ -128,7 +128,6 @@ Public Class FormModem
     End Function
 
     Private Sub CarregaPortas()
-        Dim PortaSerial As SerialPort = Nothing
         Dim sPortas() As String = SerialPort.GetPortNames
         Dim sPorta As String
         Dim I As Int16
